@@ -33,11 +33,12 @@ Public Class Browser
     ''' <summary>The radio button's onclick: RadioCheck unchecks the other rows, then it posts back.</summary>
     Public Sub SelectAccount(row As Integer)
         Dim form = Fields()
-        For Each radio In Names("uxselectrdo")
+        Dim radios = Names("uxselectrdo")
+        For Each radio In radios
             form.Remove(radio)
         Next
-        form(Names("uxselectrdo")(row)) = "uxselectrdo"
-        Send(form, Names("uxselectrdo")(row))
+        form(radios(row)) = "uxselectrdo"
+        Send(form, radios(row))
     End Sub
 
     Public Sub PostBack(target As String, Optional argument As String = "")

@@ -31,8 +31,9 @@ Public Class StopPaymentRequestJobs
         Assert.DoesNotContain("disabled", browser.Input("uxStopSubmit"))
         Dim cheque = NewChequeNumber()
         browser.Click("uxStopSubmit", "uxChequeNumber", cheque, "uxPartyName", "R. Menon", "uxChequeAmount", "99", "uxRemarks", "Lost")
-        Assert.Equal("102", SavedRequest(cheque).Element("AccountId").Value)
-        Assert.Equal("11", SavedRequest(cheque).Element("KioskId").Value)
+        Dim saved = SavedRequest(cheque)
+        Assert.Equal("102", saved.Element("AccountId").Value)
+        Assert.Equal("11", saved.Element("KioskId").Value)
     End Sub
 
     <Fact>
