@@ -40,10 +40,10 @@ Partial Class StopPaymentRequest
                 End If
 
 
-                ' Val reads only the leading numeric part, so "abc" gives 0 and is rejected here.
-                ' "12abc" gives 12 and passes, but CInt on it throws below and the catch shows
-                ' that exception's message.
-                If (Val(uxChequeNumber.Text.Trim) = 0) Then
+                ' Val reads only the leading numeric part, so "abc" gives 0 and "-5" gives -5, and both
+                ' are rejected here. "12abc" and "12.5" pass, but Integer.Parse on them throws below and
+                ' the catch shows that exception's message.
+                If (Val(uxChequeNumber.Text.Trim) <= 0) Then
                     MessageBox.Show("Cheque Number should be greator than 0.")
                     Exit Sub
                 End If
@@ -60,7 +60,7 @@ Partial Class StopPaymentRequest
                 ' The account comes from Session("accountId"), which Gridselectindex set during
                 ' Page_Load. Page_Load runs before this click handler on the same postback, so it
                 ' reflects the radio button checked now.
-                requestId = .SaveStopPaymentRequestWithChannel(SessionHelper.User.UserId, kioskId, Session("accountId"), CInt(uxChequeNumber.Text.Trim), uxChequeDate.Text, uxPartyName.Text, CDbl(uxChequeAmount.Text.Trim), uxRemarks.Text, 0, 3)
+                requestId = .SaveStopPaymentRequestWithChannel(SessionHelper.User.UserId, kioskId, Session("accountId"), Integer.Parse(uxChequeNumber.Text.Trim), uxChequeDate.Text, uxPartyName.Text, CDbl(uxChequeAmount.Text.Trim), uxRemarks.Text, 0, 3)
                 .Close()
                 ' Any result of zero or less is reported as a duplicate request.
                 If requestId > 0 Then
@@ -71,6 +71,9 @@ Partial Class StopPaymentRequest
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+            Finally
+                ' Releases the channel on every way out; after Close it does nothing.
+                .Abort()
             End Try
         End With
     End Sub
@@ -143,8 +146,12 @@ Partial Class StopPaymentRequest
                 End If
                 Session.Add("accountId", accountId)
                 Dim _clientProxy As New MelleLio.WsHelpDesk.Proxy.ClientClient
-                ds = _clientProxy.GetAccountDetails(kioskId, accountId)
-                _clientProxy.Close()
+                Try
+                    ds = _clientProxy.GetAccountDetails(kioskId, accountId)
+                    _clientProxy.Close()
+                Finally
+                    _clientProxy.Abort()
+                End Try
                 uxAccountNumberForDisplay.Text = CStr(accountRow("AccountNumberWithHead"))
 
                 ' The type code is read from the service result, not from the session row. Code 75
@@ -194,6 +201,11 @@ Partial Class StopPaymentRequest
         ds = CType(Session.Item("HelpDesk_AccountList"), DataSet)
         uxstoppaymentGrid.DataSource = ds.Tables("Account")
         uxstoppaymentGrid.DataBind()
+        ' As on the first load, the new page's first row is checked so that the session account,
+        ' the shown account and Submit follow a row that is checked on the page.
+        Dim uxSelectrdo = DirectCast(uxstoppaymentGrid.Rows(0).Cells(0).FindControl("uxselectrdo"), RadioButton)
+        uxSelectrdo.Checked = True
+        Gridselectindex()
     End Sub
 
     ''' <summary>

@@ -20,6 +20,9 @@ Namespace MelleLio.WsHelpDesk.Proxy
 
         Public Sub Close()
         End Sub
+
+        Public Sub Abort()
+        End Sub
     End Class
 
     Public Class RequestClient
@@ -66,6 +69,9 @@ Namespace MelleLio.WsHelpDesk.Proxy
         End Function
 
         Public Sub Close()
+        End Sub
+
+        Public Sub Abort()
         End Sub
     End Class
 End Namespace

@@ -75,6 +75,12 @@ Public Class StopPaymentRequestJobs
         Assert.Contains("013-CC-0000108", browser.Page)
         Assert.DoesNotContain("011-SB-0000101", browser.Page)
         Assert.DoesNotContain("011-FD-0000103", browser.Page)
+        Assert.Equal("CC/104", browser.Shown("uxAccountNumberForDisplay"))
+
+        Dim cheque = NewChequeNumber()
+        browser.Click("uxStopSubmit", "uxChequeNumber", cheque, "uxPartyName", "P. Nair", "uxChequeAmount", "10", "uxRemarks", "Lost")
+        Dim saved = SavedRequest(cheque)
+        Assert.Equal({"104", "12"}, {saved.Element("AccountId").Value, saved.Element("KioskId").Value})
     End Sub
 
     <Fact>
