@@ -95,19 +95,19 @@ Partial Class StopPaymentRequest
 
 
     Public Sub BindAccountGrid()
-        Dim ds1 As DataSet
-        ds1 = CType(Session.Item("HelpDesk_AccountList"), DataSet)
-        If ds1.Tables("Account").Rows.Count > 0 Then
+        Dim accountList As DataSet
+        accountList = CType(Session.Item("HelpDesk_AccountList"), DataSet)
+        If accountList.Tables("Account").Rows.Count > 0 Then
             ' The Account table in the session is emptied and refilled with only codes 78, 79 and
             ' 82. Paging and the account lookup in Gridselectindex therefore see the filtered rows
             ' only.
-            If ds1.Tables("Account").Select("AccountTypeCode IN (78,79,82) ").Length > 0 Then
-                Dim dtable As DataTable = ds1.Tables("Account").Select("AccountTypeCode IN (78,79,82) ").CopyToDataTable()
-                ds1.Tables("Account").Clear()
-                ds1.Tables("Account").Merge(dtable)
+            If accountList.Tables("Account").Select("AccountTypeCode IN (78,79,82) ").Length > 0 Then
+                Dim dtable As DataTable = accountList.Tables("Account").Select("AccountTypeCode IN (78,79,82) ").CopyToDataTable()
+                accountList.Tables("Account").Clear()
+                accountList.Tables("Account").Merge(dtable)
 
                 dtable.Dispose()
-                uxstoppaymentGrid.DataSource = ds1.Tables("Account")
+                uxstoppaymentGrid.DataSource = accountList.Tables("Account")
                 uxstoppaymentGrid.DataBind()
                 ' Row 0 is pre-checked so that Gridselectindex on this same first load selects an
                 ' account.
@@ -121,7 +121,7 @@ Partial Class StopPaymentRequest
         End If
     End Sub
     Public Sub Gridselectindex()
-        Dim ds As New DataSet
+        Dim accountDetails As New DataSet
         For index As Integer = 0 To uxstoppaymentGrid.Rows.Count - 1
             Dim uxSelectrdo = DirectCast(uxstoppaymentGrid.Rows(index).Cells(0).FindControl("uxselectrdo"), RadioButton)
             Dim uxhidgridaccountId = DirectCast(uxstoppaymentGrid.Rows(index).Cells(0).FindControl("hidgridaccountId"), HiddenField)
@@ -131,11 +131,11 @@ Partial Class StopPaymentRequest
             If uxSelectrdo.Checked = True Then
                 Dim accountId As Integer = CInt(uxhidgridaccountId.Value)
                 Dim accountRow As DataRow = Nothing
-                Dim datasets As DataSet
-                datasets = CType(Session.Item("HelpDesk_AccountList"), DataSet)
-                For Each datarowsordsave As DataRow In datasets.Tables("account").Rows
-                    If CInt(datarowsordsave("accountid")) = accountId Then
-                        accountRow = datarowsordsave
+                Dim accountList As DataSet
+                accountList = CType(Session.Item("HelpDesk_AccountList"), DataSet)
+                For Each row As DataRow In accountList.Tables("account").Rows
+                    If CInt(row("accountid")) = accountId Then
+                        accountRow = row
                         Exit For
                     End If
                 Next
@@ -147,7 +147,7 @@ Partial Class StopPaymentRequest
                 Session.Add("accountId", accountId)
                 Dim _clientProxy As New MelleLio.WsHelpDesk.Proxy.ClientClient
                 Try
-                    ds = _clientProxy.GetAccountDetails(kioskId, accountId)
+                    accountDetails = _clientProxy.GetAccountDetails(kioskId, accountId)
                     _clientProxy.Close()
                 Finally
                     _clientProxy.Abort()
@@ -157,7 +157,7 @@ Partial Class StopPaymentRequest
                 ' The type code is read from the service result, not from the session row. Code 75
                 ' disables submit, 78, 79, 81, 82 and 83 enable it, and any other code leaves the
                 ' button as it was.
-                Select Case CInt(ds.Tables(0).Rows(0).Item("AccountTypeCode").ToString)
+                Select Case CInt(accountDetails.Tables(0).Rows(0).Item("AccountTypeCode").ToString)
                     Case 75
                         uxMessageInfo.Visible = True
                         uxMessageInfo.Text = "There is no provision of Stop Payment Request for FD Accounts "
@@ -197,9 +197,9 @@ Partial Class StopPaymentRequest
     Protected Sub uxstoppaymentGrid_PageIndexChanging(ByVal sender As Object, ByVal e As GridViewPageEventArgs) Handles uxstoppaymentGrid.PageIndexChanging
 
         uxstoppaymentGrid.PageIndex = e.NewPageIndex
-        Dim ds As DataSet
-        ds = CType(Session.Item("HelpDesk_AccountList"), DataSet)
-        uxstoppaymentGrid.DataSource = ds.Tables("Account")
+        Dim accountList As DataSet
+        accountList = CType(Session.Item("HelpDesk_AccountList"), DataSet)
+        uxstoppaymentGrid.DataSource = accountList.Tables("Account")
         uxstoppaymentGrid.DataBind()
         ' As on the first load, the new page's first row is checked so that the session account,
         ' the shown account and Submit follow a row that is checked on the page.
