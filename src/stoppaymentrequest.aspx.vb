@@ -53,7 +53,7 @@ Partial Class StopPaymentRequest
                 For index As Integer = 0 To uxstoppaymentGrid.Rows.Count - 1
                     Dim uxSelectrdo = DirectCast(uxstoppaymentGrid.Rows(index).Cells(0).FindControl("uxselectrdo"), RadioButton)
                     If uxSelectrdo.Checked = True Then
-                        kioskId = Convert.ToInt64(Convert.ToInt32(Me.uxstoppaymentGrid.DataKeys(index).Item("OrgElementId")))
+                        kioskId = Convert.ToInt32(Me.uxstoppaymentGrid.DataKeys(index).Item("OrgElementId"))
                     End If
                 Next
 
@@ -121,12 +121,12 @@ Partial Class StopPaymentRequest
         End If
     End Sub
     Public Sub Gridselectindex()
-        Dim accountDetails As New DataSet
+        Dim accountDetails As DataSet
         For index As Integer = 0 To uxstoppaymentGrid.Rows.Count - 1
             Dim uxSelectrdo = DirectCast(uxstoppaymentGrid.Rows(index).Cells(0).FindControl("uxselectrdo"), RadioButton)
             Dim uxhidgridaccountId = DirectCast(uxstoppaymentGrid.Rows(index).Cells(0).FindControl("hidgridaccountId"), HiddenField)
             Dim kioskId As Integer
-            kioskId = Convert.ToInt64(Convert.ToInt32(Me.uxstoppaymentGrid.DataKeys(index).Item("OrgElementId")))
+            kioskId = Convert.ToInt32(Me.uxstoppaymentGrid.DataKeys(index).Item("OrgElementId"))
 
             If uxSelectrdo.Checked = True Then
                 Dim accountId As Integer = CInt(uxhidgridaccountId.Value)
@@ -219,12 +219,12 @@ Partial Class StopPaymentRequest
             Dim balance As String = DirectCast(Me.uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("hdBalance"), HiddenField).Value
             ' The sign picks the suffix, so "-1500.5" shows "1500.50 Dr " and "0" shows "0.00 Dr
             ' ", since only values above zero are Cr.
-            DirectCast(uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("uxShowBalance"), LinkButton).Text = Math.Abs(CDbl(balance)).ToString("F2") + If(CDbl(balance) > 0, " Cr ", " Dr ")
-            DirectCast(uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("uxShowBalance"), LinkButton).ForeColor = Drawing.Color.Navy
+            uxShowOrHideButton.Text = Math.Abs(CDbl(balance)).ToString("F2") + If(CDbl(balance) > 0, " Cr ", " Dr ")
+            uxShowOrHideButton.ForeColor = Drawing.Color.Navy
             DirectCast(uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("uxHideBalance"), LinkButton).Visible = True
         Else
             DirectCast(uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("uxHideBalance"), LinkButton).Visible = False
-            DirectCast(uxstoppaymentGrid.Rows(e.NewEditIndex).FindControl("uxShowBalance"), LinkButton).Text = "Show Balance"
+            uxShowOrHideButton.Text = "Show Balance"
         End If
     End Sub
 
