@@ -110,9 +110,7 @@ Public Class stoppaymentrequest_aspx
     ''' as an empty string, not an exception.
     ''' </summary>
     Public Sub __DataBinding__control6(sender As Object, e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As HiddenField = DirectCast(sender, HiddenField)
-        container = DirectCast(CObj(target.BindingContainer), IDataItemContainer)
         target.Value = Convert.ToString(Me.Eval("AccountId"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -226,9 +224,7 @@ Public Class stoppaymentrequest_aspx
     ''' comma-decimal culture. Anything parsing hdBalance must use the same culture.
     ''' </summary>
     Public Sub __DataBinding__control18(sender As Object, e As EventArgs)
-        Dim container As IDataItemContainer
         Dim target As HiddenField = DirectCast(sender, HiddenField)
-        container = DirectCast(CObj(target.BindingContainer), IDataItemContainer)
         target.Value = Convert.ToString(Me.Eval("Balance"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -403,8 +399,8 @@ Public Class stoppaymentrequest_aspx
         uxChequeDate = picker
         ' The date picker is created here rather than through LoadControl, so it has to be
         ' initialized against the page to build its own content.
-        DirectCast(picker, UserControl).InitializeAsUserControl(Me.Page)
-        DirectCast(picker, Control).ID = "uxChequeDate"
+        picker.InitializeAsUserControl(Me.Page)
+        picker.ID = "uxChequeDate"
         Return picker
     End Function
 
