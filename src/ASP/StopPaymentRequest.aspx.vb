@@ -304,11 +304,9 @@ Public Class stoppaymentrequest_aspx
         ' With paging on, 12 accounts show as pages of 5, 5 and 2. PageIndexChanging must be
         ' handled because no data source control is attached.
         grid.PageSize = 5
-        Dim keyNames(0) As String
         ' DataKeys for each row carry OrgElementId, while the row's AccountId sits in
         ' hidgridaccountId. Both are available to the code behind this page.
-        keyNames(0) = "OrgElementId"
-        grid.DataKeyNames = keyNames
+        grid.DataKeyNames = New String() {"OrgElementId"}
         grid.AllowPaging = True
         __BuildControl__control2(grid.Columns)
         Return grid
@@ -364,11 +362,9 @@ Public Class stoppaymentrequest_aspx
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control24() As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
-        Dim box As TextBox
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-        box = __BuildControluxChequebookNumber()
-        parser.AddParsedSubObject(box)
+        parser.AddParsedSubObject(__BuildControluxChequebookNumber())
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                   " & vbCrLf & "                                   " & vbCrLf & "                                "))
         Return cell
     End Function
@@ -476,40 +472,19 @@ Public Class stoppaymentrequest_aspx
 
     <DebuggerNonUserCode()>
     Private Sub __BuildControlContent1(ctrl As Control)
-        Dim summary As ValidationSummary = __BuildControlvldSummary()
-        Dim remarksBox As TextBox
-        Dim submitButton, cancelButton As Button
-        Dim messageLabel As Label
-        Dim grid As GridView
-        Dim accountLabel As Label
-        Dim chequeNumberBox As TextBox
-        Dim chequebookRow As HtmlTableRow
-        Dim datePicker As usercontrols_tssipldatepicker_ascx
-        Dim partyNameBox, amountBox As TextBox
         Dim parser As IParserAccessor = ctrl
-        parser.AddParsedSubObject(summary)
-        messageLabel = __BuildControluxMessageInfo()
-        parser.AddParsedSubObject(messageLabel)
-        grid = __BuildControluxstoppaymentGrid()
-        parser.AddParsedSubObject(grid)
-        accountLabel = __BuildControluxAccountNumberForDisplay()
-        parser.AddParsedSubObject(accountLabel)
-        chequeNumberBox = __BuildControluxChequeNumber()
-        parser.AddParsedSubObject(chequeNumberBox)
-        chequebookRow = __BuildControl__control21()
-        parser.AddParsedSubObject(chequebookRow)
-        datePicker = __BuildControluxChequeDate()
-        parser.AddParsedSubObject(datePicker)
-        partyNameBox = __BuildControluxPartyName()
-        parser.AddParsedSubObject(partyNameBox)
-        amountBox = __BuildControluxChequeAmount()
-        parser.AddParsedSubObject(amountBox)
-        remarksBox = __BuildControluxRemarks()
-        parser.AddParsedSubObject(remarksBox)
-        submitButton = __BuildControluxStopSubmit()
-        parser.AddParsedSubObject(submitButton)
-        cancelButton = __BuildControluxCancel()
-        parser.AddParsedSubObject(cancelButton)
+        parser.AddParsedSubObject(__BuildControlvldSummary())
+        parser.AddParsedSubObject(__BuildControluxMessageInfo())
+        parser.AddParsedSubObject(__BuildControluxstoppaymentGrid())
+        parser.AddParsedSubObject(__BuildControluxAccountNumberForDisplay())
+        parser.AddParsedSubObject(__BuildControluxChequeNumber())
+        parser.AddParsedSubObject(__BuildControl__control21())
+        parser.AddParsedSubObject(__BuildControluxChequeDate())
+        parser.AddParsedSubObject(__BuildControluxPartyName())
+        parser.AddParsedSubObject(__BuildControluxChequeAmount())
+        parser.AddParsedSubObject(__BuildControluxRemarks())
+        parser.AddParsedSubObject(__BuildControluxStopSubmit())
+        parser.AddParsedSubObject(__BuildControluxCancel())
         ' The content area renders only through __RenderContent1, so a child that is added but
         ' never rendered by index there does not appear in the output.
         ctrl.SetRenderMethodDelegate(New RenderMethod(AddressOf __RenderContent1))
